@@ -69,12 +69,12 @@ Public Class frmPlmEdit
         Dim bx As Integer
 
         jid = cmbJointSelect.SelectedIndex
-        ' Combo indexes 0 to 10 are side 0 and show in panel boxes 11 to 21. Indexes 11 and up are
-        ' side 1 and show in boxes 0 to 10. Example: index 3 gives side 0, joint 3, box 14; index
-        ' 14 gives side 1, joint 3, box 3.
+        ' Combo indexes 0 to 10 are side 0 and show in the panel box of the same joint. Indexes 11
+        ' and up are side 1 and show in boxes 0 to 10. Example: index 3 gives side 0, joint 3, box 3;
+        ' index 14 gives side 1, joint 3, box 3.
         If jid < 11 Then
             rightleft = 0
-            bx = jid + 11
+            bx = jid
         Else
             rightleft = 1
             jid = jid - 11

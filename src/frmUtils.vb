@@ -397,7 +397,7 @@ Public Class frmUtils
         joint_home_read()
 
         For i% = 0 To 7
-            ar_textbox(i).Text = joint_data_org(i)
+            joint_data_org(i) = ar_textbox(i).Text
         Next
         ' When radioDeg was checked, clearing it fires radioDeg_CheckedChanged, which swaps the
         ' text box contents.
