@@ -121,13 +121,13 @@ Public Class frmPgmMode
                     last_coo(2) = 10.0
                     'サーボ角度計算（全体座標系から全体座標系へ）
                     JointCalc.coo2servo3ax(last_coo, ser_data, joint_ang)
-                    '指定位置へサーボ移動
-                    move_servo(frmUtils.servo_data_present_deg)
                     'サーボ現在位置を保存
                     For i = 0 To 2
                         frmUtils.servo_data_present_deg(i) = joint_ang(i)
                         frmUtils.servo_data_present(i) = ser_data(i)
                     Next
+                    '指定位置へサーボ移動
+                    move_servo(frmUtils.servo_data_present_deg)
                     f_success = False
                 End If
 
