@@ -207,7 +207,6 @@ Public Class JointCalc
         Dim x1 As Double
         Dim y1 As Double
         Dim a11 As Double
-        Dim a12 As Double
         Dim c2 As Double
         Dim d As Double
         Dim D1 As Double
@@ -318,12 +317,10 @@ Public Class JointCalc
             coo(0, 0) = X - a123
             coo(0, 1) = Y - a123
 
-            ' cx, cy is the foot of the perpendicular from the first point onto the centre line.
-            ' k_min is the distance to it.
-            a11 = uvec(1) / uvec(0)
-            a12 = rvec(1) / rvec(0)
-            cx = (a11 * x0 - a12 * X + Y - y0) / (a11 - a12)
-            cy = a11 * (cx - x0) + y0 '直線z
+            ' cx, cy is the foot of the perpendicular from the first point onto the centre line,
+            ' a*c2 along uvec from centre 0. k_min is the distance to it.
+            cx = a * c2 * uvec(0) + x0
+            cy = a * c2 * uvec(1) + y0
 
 
             '交点1と交点2の中間座標を求めて方向を決める

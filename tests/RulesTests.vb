@@ -23,6 +23,10 @@ Public Class RulesTests
         Dim apart As Double(,) = {{0, 0}, {3, 4}, {0, 0}}
         Assert.Equal(0, JointCalc.crcir(apart, {3.0, 4.0}))
         Assert.Equal({-0.84, 2.88, 3.0, 0.0}, {apart(0, 0), apart(0, 1), apart(1, 0), apart(1, 1)}, New Tolerance())
+        ' Centres at the same height, as for a target at z = 0.
+        Dim level As Double(,) = {{0, 0}, {2, 0}, {0, 0}}
+        Assert.Equal(0, JointCalc.crcir(level, {2.0, 2.0}))
+        Assert.Equal({1.0, Math.Sqrt(3), 1.0, -Math.Sqrt(3)}, {level(0, 0), level(0, 1), level(1, 0), level(1, 1)}, New Tolerance())
     End Sub
 
     <Fact>
