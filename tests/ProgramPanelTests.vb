@@ -63,6 +63,9 @@ Public Class ProgramPanelTests
         IO.File.Delete(file)
         Arm.Sent(Sub() Ui.Click(Pgm.btnReturn))
         Ui.Run(Sub()
+                   ' Mono's dialogs open where they last looked, unless they are told where.
+                   Pgm.OpenFileDialog1.InitialDirectory = Ui.WorkFolder
+                   Pgm.SaveFileDialog1.InitialDirectory = Ui.WorkFolder
                    Pgm.txtPgm.Text = "FEDRAT/10" & vbCrLf & "GOHOME"
                    Ui.Click(Pgm.btnSave)
                End Sub, file)
