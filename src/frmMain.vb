@@ -79,6 +79,9 @@ Public Class frmMain
                 Catch ex As UnauthorizedAccessException
                     'アクセス権がない場合のエラー処理を記述
                     ans = MsgBox("エラー！シリアルポート（ロボット内蔵メインＣＰＵ通信用）" & comboSIO1.Text & "のオープンに失敗しました。", MsgBoxStyle.Information)
+                Catch ex As Exception When TypeOf ex Is ArgumentException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                    ' No port name, or a baud rate text that is not a positive Integer
+                    ans = MsgBox("エラー！シリアルポート（ロボット内蔵メインＣＰＵ通信用）" & comboSIO1.Text & "のオープンに失敗しました。", MsgBoxStyle.Information)
                 End Try
 
             End With                            'COMポートに関する処理の終了

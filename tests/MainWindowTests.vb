@@ -77,16 +77,20 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Connect_ToAPortThatDoesNotExist_ShowsTheOpenError()
+    Public Sub Connect_ToAPortThatDoesNotExist_OrWithNoPortOrNoRate_ShowsTheOpenError()
         Dim port As String = Path.Combine(Ui.WorkFolder, "no_such_port")
         Dim messages As List(Of String) = Ui.Run(Sub()
                                                       If Main.SerialPort1.IsOpen Then Ui.Click(Main.btnComSwitch)
-                                                      Main.comboSIO1.Text = port
-                                                      Ui.Click(Main.btnComSwitch)
-                                                      Assert.False(Main.SerialPort1.IsOpen)
-                                                      Assert.Equal(Values.org_back_color, Main.btnComSwitch.BackColor)
+                                                      For Each choice As String() In {({port, "38400"}), ({"", "38400"}), ({Arm.Port, "fast"})}
+                                                          Main.comboSIO1.Text = choice(0)
+                                                          Main.ComboBox1.Text = choice(1)
+                                                          Ui.Click(Main.btnComSwitch)
+                                                          Assert.False(Main.SerialPort1.IsOpen)
+                                                          Assert.Equal(Values.org_back_color, Main.btnComSwitch.BackColor)
+                                                      Next
+                                                      Main.ComboBox1.Text = "38400"
                                                   End Sub)
-        Assert.Equal({"エラー！シリアルポート（ロボット内蔵メインＣＰＵ通信用）" & port & "のオープンに失敗しました。"}, messages)
+        Assert.Equal({port, "", Arm.Port}.Select(Function(name) "エラー！シリアルポート（ロボット内蔵メインＣＰＵ通信用）" & name & "のオープンに失敗しました。"), messages)
     End Sub
 
     <Fact>
