@@ -46,20 +46,23 @@ Public Class JointPlm
 
         If File.Exists(pal_fname) Then
             FileOpen(pal_r, pal_fname, OpenMode.Input)
-            ' Expects the header line, then 8 lines with a name and at least six comma-separated
-            ' values. Fewer lines or fields raise an error.
-            servo_st_en_area_name(si, 0) = LineInput(pal_r)
-            For fi = 0 To 7
-                line_text = LineInput(pal_r)
-                barr = line_text.Split(CChar(","))
-                servo_st_en_field_name(si, fi) = barr(0)
-                For di = 0 To 5
-                    ' Val skips the leading space left by the writer, and text that is not numeric
-                    ' reads as 0.
-                    servo_st_en(si, fi, di) = Val(barr(di + 1))
+            Try
+                ' Expects the header line, then 8 lines with a name and at least six comma-separated
+                ' values. Fewer lines or fields raise an error.
+                servo_st_en_area_name(si, 0) = LineInput(pal_r)
+                For fi = 0 To 7
+                    line_text = LineInput(pal_r)
+                    barr = line_text.Split(CChar(","))
+                    servo_st_en_field_name(si, fi) = barr(0)
+                    For di = 0 To 5
+                        ' Val skips the leading space left by the writer, and text that is not numeric
+                        ' reads as 0.
+                        servo_st_en(si, fi, di) = Val(barr(di + 1))
+                    Next
                 Next
-            Next
-            FileClose(pal_r)
+            Finally
+                FileClose(pal_r)
+            End Try
         Else
             MsgBox(pal_fname & "ファイルが見つかりません。")
         End If
@@ -83,25 +86,28 @@ Public Class JointPlm
 
         If File.Exists(pal_fname) Then
             FileOpen(pal_r, pal_fname, OpenMode.Input)
-            bone_area_name(ai) = LineInput(pal_r)
-            For fi = 0 To 1
-                line_text = LineInput(pal_r)
-                barr = line_text.Split(CChar(","))
-                bone_field_name(ai, fi) = barr(0)
-                bone_length(ai, fi) = Val(barr(1))
-            Next
-
-            servo_min_max_area_name(ai, 0) = LineInput(pal_r)
-            For fi = 0 To 7
-                line_text = LineInput(pal_r)
-                barr = line_text.Split(CChar(","))
-                servo_min_max_field_name(ai, fi) = barr(0)
-                For di = 0 To 1
-                    servo_min_max(ai, fi, di) = Val(barr(di + 1))
+            Try
+                bone_area_name(ai) = LineInput(pal_r)
+                For fi = 0 To 1
+                    line_text = LineInput(pal_r)
+                    barr = line_text.Split(CChar(","))
+                    bone_field_name(ai, fi) = barr(0)
+                    bone_length(ai, fi) = Val(barr(1))
                 Next
-            Next
 
-            FileClose(pal_r)
+                servo_min_max_area_name(ai, 0) = LineInput(pal_r)
+                For fi = 0 To 7
+                    line_text = LineInput(pal_r)
+                    barr = line_text.Split(CChar(","))
+                    servo_min_max_field_name(ai, fi) = barr(0)
+                    For di = 0 To 1
+                        servo_min_max(ai, fi, di) = Val(barr(di + 1))
+                    Next
+                Next
+
+            Finally
+                FileClose(pal_r)
+            End Try
         Else
             MsgBox(pal_fname & "ファイルが見つかりません。")
         End If
