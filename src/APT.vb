@@ -54,7 +54,11 @@ Public Class APT
             xyz_target(2) = z_now + z_dir * servo_data_move(n, 0)
 
             '   Translate movement in COO to angles
-            JointCalc.coo2servo3ax(xyz_target, servo_data_present, rot_base_deg)
+            ' A point out of reach ends the move where the arm is.
+            If JointCalc.coo2servo3ax(xyz_target, servo_data_present, rot_base_deg) < 0 Then
+                MsgBox("エラー：入力値が関節稼働範囲を超えています", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
 
             '   Assign new angle data to output variable
             For i As Integer = 0 To 2

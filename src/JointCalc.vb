@@ -7,7 +7,7 @@ Imports System.Math
 ''' </summary>
 Public Class JointCalc
     '3 axis version
-    Public Shared Sub coo2servo3ax(ByVal coo() As Double, ByRef servo_data() As Integer, ByRef joint_angle() As Double)
+    Public Shared Function coo2servo3ax(ByVal coo() As Double, ByRef servo_data() As Integer, ByRef joint_angle() As Double) As Integer
 
         Dim si As Integer
 
@@ -55,6 +55,9 @@ Public Class JointCalc
 
         '円を２つの交点を求めて、中線(c(2,1))より大きい角度を交点（直径が高い）として選択
         si = crcir(c, r)
+        ' A target out of the links' reach returns -1 and leaves the servo data and the angles past
+        ' the base as they were.
+        If si < 0 Then Return si
         ' Picks the crossing point with the larger z, so the elbow is the upper of the two
         ' solutions.
         If c(0, 1) > c(1, 1) Then
@@ -94,8 +97,9 @@ Public Class JointCalc
             ' The two-argument overload always reads calibration side 0.
             servo_data(joint_id) = angle2servo(joint_id, joint_angle(joint_id))
         Next joint_id
+        Return 0
 
-    End Sub
+    End Function
     ''' <summary>
     ''' Takes three points and returns the direction of segment 1→2 measured from segment 0→1, in
     ''' radians within (-π, π]. Example: (0,0), (0,1), (1,1) gives -π/2.
@@ -293,8 +297,9 @@ Public Class JointCalc
             lvec(1) = y1 - y0
             '
             cx = Math.Sqrt(lvec(0) * lvec(0) + lvec(1) * lvec(1)) '高さ
-            ' Centres farther apart than r0+r1 have no crossing.
-            If cx > c Then
+            ' Centres farther apart than r0+r1, or nearer than the difference of the radii, have no
+            ' crossing.
+            If cx > c Or cx < Abs(a - b) Then
                 crcir = -1
                 Return -1
             End If

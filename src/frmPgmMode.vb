@@ -84,7 +84,7 @@ Public Class frmPgmMode
             line = lines(j).ToUpper
 
             ' f_success starts True and every recognised code clears it, so a line left True is
-            ' reported as unprocessable.
+            ' reported as unprocessable, as is a code that takes an argument and has none.
             f_success = True
             ' Empty lines and lines starting with "$" are skipped without being shown or reported.
             If line.Length = 0 Then Continue For
@@ -102,7 +102,7 @@ Public Class frmPgmMode
 
             If s.Length > 0 Then
                 'コードを識別する
-                If s(0) = "DLAY" Then
+                If s(0) = "DLAY" And s.Length > 1 Then
                     ' Val reads only the leading number, so non-numeric text gives 0 ms and no
                     ' wait.
                     time_delay = Val(s(1))
@@ -110,7 +110,7 @@ Public Class frmPgmMode
                     f_success = False
                 End If
 
-                If s(0) = "FEDRAT" Then
+                If s(0) = "FEDRAT" And s.Length > 1 Then
                     feed_rate = Val(s(1))
                     f_success = False
                 End If
@@ -131,7 +131,7 @@ Public Class frmPgmMode
                     f_success = False
                 End If
 
-                If s(0) = "GOTO" Then
+                If s(0) = "GOTO" And s.Length > 1 Then
                     APT.mw_GOTO(s(1))
                     f_success = False
                 End If
@@ -140,7 +140,7 @@ Public Class frmPgmMode
                     f_success = False
                 End If
 
-                If s(0) = "SPINDL" Then
+                If s(0) = "SPINDL" And s.Length > 1 Then
                     ' Any argument other than ON turns the spindle off.
                     If s(1) = "ON" Then
                         '主軸ON

@@ -238,7 +238,7 @@ Public Class frmUtils
             Next
         End If
 
-        move_all_servo(servo_data_present, servo_diff)
+        If move_all_servo(servo_data_present, servo_diff) = False Then Exit Sub
 
         ' Afterwards the text box values become the present positions, so the next slow move
         ' starts from them.
@@ -260,9 +260,10 @@ Public Class frmUtils
     ''' <summary>
     ''' The ByRef parameters hide the shared fields of the same names. The slow loop advances the
     ''' passed arrays in place, one servo_diff step per frame. Each frame is "B" followed by eight
-    ''' two-byte values in joint order 0 to 7.
+    ''' two-byte values in joint order 0 to 7. Returns False when nothing is sent for a joint out of
+    ''' range.
     ''' </summary>
-    Private Sub move_all_servo(ByRef servo_data_present() As Integer, ByRef servo_diff() As Integer)
+    Private Function move_all_servo(ByRef servo_data_present() As Integer, ByRef servo_diff() As Integer) As Boolean
         Dim i, i2, i3 As Integer
         Dim hex_data(4) As Byte
         Dim servo_output_val As Integer
@@ -279,7 +280,7 @@ Public Class frmUtils
                 input_deg = Val(ar_textbox(i).Text)
                 If input_deg < servo_min_max(i3, i2, 0) Or input_deg > servo_min_max(i3, i2, 1) Then
                     MsgBox("エラー：入力値が関節稼働範囲を超えています", MsgBoxStyle.Exclamation)
-                    Exit Sub
+                    Return False
                 End If
 
             Next
@@ -287,11 +288,13 @@ Public Class frmUtils
 
         If radioRaw.Checked = True Then
             If chkMoveSlow.Checked = True Then
-                ' 50 frames, matching the division by 50 in btnSnedData_Click.
+                ' 50 frames, matching the division by 50 in btnSnedData_Click. The steps are
+                ' rounded, so the last frame is the target itself.
                 For i2 = 0 To 49
                     write_sio_command("B")
                     For i = 0 To 7
                         servo_data_present(i) = servo_data_present(i) + servo_diff(i)
+                        If i2 = 49 Then servo_data_present(i) = Val(ar_textbox(i).Text)
                         output_str = Format(servo_data_present(i))
                         write_sio_int(output_str)
                     Next
@@ -309,6 +312,7 @@ Public Class frmUtils
                     write_sio_command("B")
                     For i = 0 To 7
                         servo_data_present(i) = servo_data_present(i) + servo_diff(i)
+                        If i2 = 49 Then servo_data_present(i) = angle2servo(i, Val(ar_textbox(i).Text))
                         output_str = Format(servo_data_present(i))
                         write_sio_int(output_str)
                     Next
@@ -323,8 +327,9 @@ Public Class frmUtils
                 Next
             End If
         End If
+        Return True
 
-    End Sub
+    End Function
 
 
 
@@ -351,6 +356,8 @@ Public Class frmUtils
                 Dim output_str As String
                 For i% = 0 To 7
                     output_str = ar_textbox(i).Text
+                    ' In degree mode the boxes hold angles, sent as their calibrated raw values.
+                    If radioDeg.Checked = True Then output_str = Format(angle2servo(i, Val(output_str)))
                     write_sio_int(output_str)
                 Next
                 first_move = False
@@ -394,15 +401,15 @@ Public Class frmUtils
     End Sub
 
     Private Sub btnReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReload.Click
+        ' When radioDeg was checked, clearing it fires radioDeg_CheckedChanged, which swaps the
+        ' text box contents, so it comes before the raw values are read into them.
+        radioDeg.Checked = False
+        radioRaw.Checked = True
         joint_home_read()
 
         For i% = 0 To 7
             joint_data_org(i) = ar_textbox(i).Text
         Next
-        ' When radioDeg was checked, clearing it fires radioDeg_CheckedChanged, which swaps the
-        ' text box contents.
-        radioDeg.Checked = False
-        radioRaw.Checked = True
 
     End Sub
 
@@ -418,7 +425,8 @@ Public Class frmUtils
 
         PrintLine(1, "#ＲＣサーボ中立位置")
         For i% = 0 To 7
-            current_area = "joint_data_org_" & Format(i%) & "," & ar_textbox(i).Text
+            ' In degree mode the boxes hold angles, and the raw values are those kept for Raw.
+            current_area = "joint_data_org_" & Format(i%) & "," & If(radioDeg.Checked, joint_data_raw(i), ar_textbox(i).Text)
             PrintLine(1, current_area)
         Next
 
@@ -490,7 +498,10 @@ Public Class frmUtils
         input_coo_ar(2) = Val(txtCooZ.Text)
 
         ' Only joints 0 to 2 are filled; the other text boxes keep their values.
-        coo2servo3ax(input_coo_ar, output_servo_ar, output_rad_ar)
+        If coo2servo3ax(input_coo_ar, output_servo_ar, output_rad_ar) < 0 Then
+            MsgBox("エラー：入力値が関節稼働範囲を超えています", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         If radioRaw.Checked = True Then
             TextBox1.Text = Str(output_servo_ar(0))
             TextBox2.Text = Str(output_servo_ar(1))

@@ -50,10 +50,11 @@ Public Class ProgramPanelTests
     End Sub
 
     <Fact>
-    Public Sub Run_AnUnknownCodeOrAPointOutsideTheLimits_ShowsItsMessage()
+    Public Sub Run_AnUnknownCodeACodeWithoutItsArgumentOrAPointOutsideTheLimitsOrTheReach_ShowsItsMessage()
         Dim messages As List(Of String) = Nothing
-        Dim lines As List(Of String) = Run(String.Join(vbCrLf, "GOHOME", "MOVE/1,2,3", "FEDRAT/2", "GOTO/-100,0,60"), messages)
-        Assert.Equal({"処理できない行です。" & vbCrLf & " 1 : MOVE/1,2,3", "エラー：入力値が関節稼働範囲を超えています"}, messages)
+        Dim lines As List(Of String) = Run(String.Join(vbCrLf, "GOHOME", "MOVE/1,2,3", "DLAY", "FEDRAT/2", "GOTO/-100,0,60", "GOTO/300,0,60"), messages)
+        Assert.Equal({"処理できない行です。" & vbCrLf & " 1 : MOVE/1,2,3", "処理できない行です。" & vbCrLf & " 2 : DLAY",
+                      "エラー：入力値が関節稼働範囲を超えています", "エラー：入力値が関節稼働範囲を超えています"}, messages)
         Assert.Equal({Home}, lines)
     End Sub
 

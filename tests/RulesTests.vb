@@ -37,6 +37,21 @@ Public Class RulesTests
         Dim beside As Double(,) = {{0, 0}, {10, 0}, {0, 0}}
         Assert.Equal(-1, JointCalc.crcir(beside, {3.0, 4.0}))
         Assert.Equal({0.0, 0.0, 10.0, 0.0}, {beside(0, 0), beside(0, 1), beside(1, 0), beside(1, 1)})
+        ' Nearer than 4 − 3: the smaller circle lies inside the larger.
+        Dim inside As Double(,) = {{0, 0}, {0.5, 0.5}, {0, 0}}
+        Assert.Equal(-1, JointCalc.crcir(inside, {3.0, 4.0}))
+        Assert.Equal({0.0, 0.0, 0.5, 0.5}, {inside(0, 0), inside(0, 1), inside(1, 0), inside(1, 1)})
+    End Sub
+
+    <Fact>
+    Public Sub Coo2servo3ax_APointOutOfReach_GivesMinusOneAndLeavesTheServoDataAndTheAnglesPastTheBase()
+        Ui.OpenPanel()
+        Dim servo As Integer() = {1, 2, 3, 4}
+        Dim angles As Double() = {5, 6, 7, 8}
+        ' The links are 100 and 100 long, and (0, 300, 0) lies 300 from the shoulder, at 90°.
+        Assert.Equal(-1, JointCalc.coo2servo3ax({0, 300.0, 0}, servo, angles))
+        Assert.Equal({1, 2, 3, 4}, servo)
+        Assert.Equal({90.0, 6, 7, 8}, angles)
     End Sub
 
     <Fact>

@@ -62,21 +62,32 @@ Public Class ServoPanelTests
     End Sub
 
     <Fact>
-    Public Sub NeutralFile_SaveThenReLoadBringsTheValuesBack_AndGenerateGivesTheRawForZeroDegrees()
+    Public Sub NeutralFile_SaveThenReLoadBringsTheRawValuesBack_InEitherUnit_AndGenerateGivesTheRawForZeroDegrees()
         Dim file As String = Path.Combine(Ui.WorkFolder, "edu_arm1_joint_home.dat")
         Dim shipped As String = IO.File.ReadAllText(file)
+        Dim saved As String() = {"7000", "7010", "7020", "7030", "7040", "7050", "7060", "7070"}
         Ui.OpenPanel()
         Try
             Dim messages As List(Of String) = Ui.Run(Sub()
                                                           Panel.radioRaw.Checked = True
-                                                          SetBoxes("7000", "7010", "7020", "7030", "7040", "7050", "7060", "7070")
+                                                          SetBoxes(saved)
                                                           Ui.Click(Panel.btnSave)
                                                       End Sub)
             Assert.Equal({"edu_arm1_joint_home 出力完了"}, messages)
             Ui.Run(Sub()
                        SetBoxes("1", "1", "1", "1", "1", "1", "1", "1")
+                       Panel.radioDeg.Checked = True
+                       SetBoxes("12", "12", "12", "12", "12", "12", "12", "12")
                        Ui.Click(Panel.btnReload)
-                       Assert.Equal({"7000", "7010", "7020", "7030", "7040", "7050", "7060", "7070"}, Boxes())
+                       Assert.True(Panel.radioRaw.Checked)
+                       Assert.Equal(saved, Boxes())
+                       Panel.radioDeg.Checked = True
+                       Assert.Equal(Enumerable.Repeat("12", 8), Boxes())
+                       ' Saved in degrees, the file still holds the raw values.
+                       IO.File.Delete(file)
+                       Ui.Click(Panel.btnSave)
+                       Assert.Equal(saved.Select(Function(value, i) "joint_data_org_" & i & "," & value), IO.File.ReadAllLines(file).Skip(1))
+                       Panel.radioRaw.Checked = True
                        Ui.Click(Panel.btnGenerateNewtraldata)
                        Assert.Equal(Enumerable.Repeat("7500", 8), Boxes())
                    End Sub)
@@ -115,19 +126,25 @@ Public Class ServoPanelTests
     ' upper one (joint 2 = 90 − 45.58 = 44.4). Raw: 7500 + 2556 × 26.61 / 90 = 8255 and
     ' 7500 − 2756 × 44.42 / 90 = 6139.
     <Fact>
-    Public Sub Test_GivesTheJointsForThePoint_InDegreesAndRaw()
+    Public Sub Test_GivesTheJointsForThePoint_InDegreesAndRaw_AndForAPointOutOfReachShowsTheRangeMessage()
         Ui.OpenPanel()
-        Ui.Run(Sub()
-                   Panel.txtCooX.Text = "140.0"
-                   Panel.txtCooY.Text = "0.0"
-                   Panel.txtCooZ.Text = "120.0"
-                   Panel.radioDeg.Checked = True
-                   Ui.Click(Panel.btnTest)
-                   Assert.Equal({"0.0", "-26.6", "44.4"}, Boxes().Take(3))
-                   Panel.radioRaw.Checked = True
-                   Ui.Click(Panel.btnTest)
-                   Assert.Equal({"7500", "8255", "6139"}, Boxes().Take(3).Select(Function(box) box.Trim()))
-               End Sub)
+        Dim messages As List(Of String) = Ui.Run(Sub()
+                                                          Panel.txtCooX.Text = "140.0"
+                                                          Panel.txtCooY.Text = "0.0"
+                                                          Panel.txtCooZ.Text = "120.0"
+                                                          Panel.radioDeg.Checked = True
+                                                          Ui.Click(Panel.btnTest)
+                                                          Assert.Equal({"0.0", "-26.6", "44.4"}, Boxes().Take(3))
+                                                          Panel.radioRaw.Checked = True
+                                                          Ui.Click(Panel.btnTest)
+                                                          Assert.Equal({"7500", "8255", "6139"}, Boxes().Take(3).Select(Function(box) box.Trim()))
+                                                          ' 300 from the shoulder, past the two links' 200: the boxes keep what they held.
+                                                          Panel.txtCooX.Text = "300.0"
+                                                          Dim held As String() = Boxes()
+                                                          Ui.Click(Panel.btnTest)
+                                                          Assert.Equal(held, Boxes())
+                                                      End Sub)
+        Assert.Equal({"エラー：入力値が関節稼働範囲を超えています"}, messages)
     End Sub
 
     Private Shared Sub PowerOn()
@@ -155,17 +172,15 @@ Public Class ServoPanelTests
     End Function
 
     <Fact>
-    Public Sub Send_Raw_SendsTheBoxes_AndInterpolatedIn50FramesEndingNearTheTarget()
+    Public Sub Send_Raw_SendsTheBoxes_AndInterpolatedIn50FramesEndingOnTheTarget()
         Assert.Equal({"B 7000 7100 7200 7300 7400 7500 7600 7700"}, Send(False, {"7000", "7100", "7200", "7300", "7400", "7500", "7600", "7700"}))
 
         Dim target As Integer() = {7500, 7500, 7523, 7300, 7400, 7500, 7600, 7200}
         Dim lines As List(Of String) = Send(False, target.Select(Function(value) value.ToString()).ToArray(), slow:=True)
         Assert.Equal(50, lines.Count)
         Assert.All(lines, Sub(line) Assert.StartsWith("B ", line))
-        Dim last As Integer() = lines.Last().Substring(2).Split(" "c).Select(Function(value) CInt(value)).ToArray()
-        For i As Integer = 0 To 7
-            Assert.InRange(last(i), target(i) - 25, target(i) + 25)
-        Next
+        ' Steps of 500 / 50, 400 / 50, 323 / 50 …: the last frame is the target even where they are rounded.
+        Assert.Equal("B " & String.Join(" ", target), lines.Last())
     End Sub
 
     <Fact>
@@ -175,10 +190,15 @@ Public Class ServoPanelTests
     End Sub
 
     <Fact>
-    Public Sub Send_DegreesOutsideTheLimits_ShowsTheRangeMessageAndSendsNothing()
+    Public Sub Send_DegreesOutsideTheLimits_ShowsTheRangeMessage_SendsNothingAndKeepsThePresentPositions()
         Dim messages As List(Of String) = Nothing
+        PowerOn()
+        Dim present As Integer() = CType(frmUtils.servo_data_present.Clone(), Integer())
+        Dim presentDegrees As Double() = CType(frmUtils.servo_data_present_deg.Clone(), Double())
         Assert.Empty(Send(True, {"0", "0", "0", "91", "0", "0", "0", "0"}, messages:=messages))
         Assert.Equal({"エラー：入力値が関節稼働範囲を超えています"}, messages)
+        Assert.Equal(present, frmUtils.servo_data_present)
+        Assert.Equal(presentDegrees, frmUtils.servo_data_present_deg)
     End Sub
 
     <Fact>
@@ -192,7 +212,7 @@ Public Class ServoPanelTests
     End Sub
 
     <Fact>
-    Public Sub Power_FirstOnSendsTheBoxesThenK1_ThenTogglesK0AndK1()
+    Public Sub Power_FirstOnSendsTheBoxesInEitherUnitThenK1_ThenTogglesK0AndK1()
         Arm.Connect()
         Ui.OpenPanel()
         Arm.Sent(Sub()
@@ -206,5 +226,14 @@ Public Class ServoPanelTests
         Assert.Equal({"K 0"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
         Ui.Run(Sub() Assert.False(Panel.btnSnedData.Enabled))
         Assert.Equal({"K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        ' In degrees the first frame holds the angles' raw values: 45° → 6122 and 90° → 4744.
+        Arm.Sent(Sub()
+                     Ui.Click(Panel.Button3)
+                     frmUtils.first_move = True
+                     Panel.radioDeg.Checked = True
+                     SetBoxes("0", "45", "0", "90", "0", "0", "0", "0")
+                 End Sub)
+        Assert.Equal({"B 7500 6122 7500 4744 7500 7500 7500 7500", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        Ui.Run(Sub() Panel.radioRaw.Checked = True)
     End Sub
 End Class
