@@ -67,7 +67,7 @@ Public Class frmPgmMode
 
     Private Sub btnRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRun.Click
         Dim j, n, i As Integer
-        Dim time_delay As Integer ' milco sec
+        Dim time_delay As Integer ' milli sec
         Dim tx_byte As Byte() = New Byte(4) {}
         Dim joint_ang(3) As Double
         Dim ser_data(3) As Integer

@@ -24,12 +24,12 @@ Partial Class frmPlmEdit
     Private Sub InitializeComponent()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.radioShift = New System.Windows.Forms.RadioButton
-        Me.radioPropotion = New System.Windows.Forms.RadioButton
+        Me.radioProportion = New System.Windows.Forms.RadioButton
         Me.Label4 = New System.Windows.Forms.Label
         Me.txtShiftDiff = New System.Windows.Forms.TextBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.cmbJointSelect = New System.Windows.Forms.ComboBox
-        Me.txtPropotionDiff = New System.Windows.Forms.TextBox
+        Me.txtProportionDiff = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.radioRight = New System.Windows.Forms.RadioButton
         Me.radioLeft = New System.Windows.Forms.RadioButton
@@ -50,12 +50,12 @@ Partial Class frmPlmEdit
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.radioShift)
-        Me.GroupBox1.Controls.Add(Me.radioPropotion)
+        Me.GroupBox1.Controls.Add(Me.radioProportion)
         Me.GroupBox1.Controls.Add(Me.Label4)
         Me.GroupBox1.Controls.Add(Me.txtShiftDiff)
         Me.GroupBox1.Controls.Add(Me.Label2)
         Me.GroupBox1.Controls.Add(Me.cmbJointSelect)
-        Me.GroupBox1.Controls.Add(Me.txtPropotionDiff)
+        Me.GroupBox1.Controls.Add(Me.txtProportionDiff)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 12)
         Me.GroupBox1.Name = "GroupBox1"
@@ -75,14 +75,14 @@ Partial Class frmPlmEdit
         Me.radioShift.TabStop = True
         Me.radioShift.UseVisualStyleBackColor = True
         '
-        'radioPropotion
+        'radioProportion
         '
-        Me.radioPropotion.AutoSize = True
-        Me.radioPropotion.Location = New System.Drawing.Point(149, 54)
-        Me.radioPropotion.Name = "radioPropotion"
-        Me.radioPropotion.Size = New System.Drawing.Size(14, 13)
-        Me.radioPropotion.TabIndex = 119
-        Me.radioPropotion.UseVisualStyleBackColor = True
+        Me.radioProportion.AutoSize = True
+        Me.radioProportion.Location = New System.Drawing.Point(149, 54)
+        Me.radioProportion.Name = "radioProportion"
+        Me.radioProportion.Size = New System.Drawing.Size(14, 13)
+        Me.radioProportion.TabIndex = 119
+        Me.radioProportion.UseVisualStyleBackColor = True
         '
         'Label4
         '
@@ -120,15 +120,15 @@ Partial Class frmPlmEdit
         Me.cmbJointSelect.Size = New System.Drawing.Size(132, 22)
         Me.cmbJointSelect.TabIndex = 113
         '
-        'txtPropotionDiff
+        'txtProportionDiff
         '
-        Me.txtPropotionDiff.Location = New System.Drawing.Point(93, 50)
-        Me.txtPropotionDiff.Margin = New System.Windows.Forms.Padding(4)
-        Me.txtPropotionDiff.Name = "txtPropotionDiff"
-        Me.txtPropotionDiff.Size = New System.Drawing.Size(53, 21)
-        Me.txtPropotionDiff.TabIndex = 112
-        Me.txtPropotionDiff.Text = "2"
-        Me.txtPropotionDiff.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtProportionDiff.Location = New System.Drawing.Point(93, 50)
+        Me.txtProportionDiff.Margin = New System.Windows.Forms.Padding(4)
+        Me.txtProportionDiff.Name = "txtProportionDiff"
+        Me.txtProportionDiff.Size = New System.Drawing.Size(53, 21)
+        Me.txtProportionDiff.TabIndex = 112
+        Me.txtProportionDiff.Text = "2"
+        Me.txtProportionDiff.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label1
         '
@@ -287,7 +287,7 @@ Partial Class frmPlmEdit
     End Sub
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents cmbJointSelect As System.Windows.Forms.ComboBox
-    Friend WithEvents txtPropotionDiff As System.Windows.Forms.TextBox
+    Friend WithEvents txtProportionDiff As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents radioRight As System.Windows.Forms.RadioButton
     Friend WithEvents radioLeft As System.Windows.Forms.RadioButton
@@ -302,7 +302,7 @@ Partial Class frmPlmEdit
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents btnDown_S As System.Windows.Forms.Button
     Friend WithEvents radioShift As System.Windows.Forms.RadioButton
-    Friend WithEvents radioPropotion As System.Windows.Forms.RadioButton
+    Friend WithEvents radioProportion As System.Windows.Forms.RadioButton
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents radioMid As System.Windows.Forms.RadioButton

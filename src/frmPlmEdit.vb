@@ -19,14 +19,14 @@ Public Class frmPlmEdit
                 ' Example: mid 7500, left 10056, 2% gives diff -51.12. "←" makes left 10107 and
                 ' "→" makes left 10005. Mid never changes here.
                 v = Val(txtMidRaw.Text) - Val(txtLeftRaw.Text)  '差分
-                diff = v * Val(txtPropotionDiff.Text) / 100.0
+                diff = v * Val(txtProportionDiff.Text) / 100.0
                 v = Val(txtLeftRaw.Text) - diff
                 ' "#####" rounds to a whole raw value.
                 txtLeftRaw.Text = Format(v, "#####")
             End If
             If radioRight.Checked = True Then
                 v = Val(txtRightRaw.Text) - Val(txtMidRaw.Text)  '差分
-                diff = v * Val(txtPropotionDiff.Text) / 100.0
+                diff = v * Val(txtProportionDiff.Text) / 100.0
                 v = Val(txtRightRaw.Text) - diff
                 txtRightRaw.Text = Format(v, "#####")
             End If
@@ -50,13 +50,13 @@ Public Class frmPlmEdit
         Else
             If radioLeft.Checked = True Then
                 v = Val(txtMidRaw.Text) - Val(txtLeftRaw.Text)  '差分
-                diff = v * Val(txtPropotionDiff.Text) / 100.0
+                diff = v * Val(txtProportionDiff.Text) / 100.0
                 v = Val(txtLeftRaw.Text) + diff
                 txtLeftRaw.Text = Format(v, "#####")
             End If
             If radioRight.Checked = True Then
                 v = Val(txtRightRaw.Text) - Val(txtMidRaw.Text)  '差分
-                diff = v * Val(txtPropotionDiff.Text) / 100.0
+                diff = v * Val(txtProportionDiff.Text) / 100.0
                 v = Val(txtRightRaw.Text) + diff
                 txtRightRaw.Text = Format(v, "#####")
             End If
@@ -121,7 +121,7 @@ Public Class frmPlmEdit
 
     End Sub
 
-    Private Sub radioPropotion_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioPropotion.CheckedChanged
+    Private Sub radioProportion_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioProportion.CheckedChanged
         ' Slope mode moves only an end point, so the mid point can't be chosen.
         radioMid.Enabled = False
     End Sub

@@ -19,7 +19,7 @@ Partial Class frmUtils
     Private Sub InitializeComponent()
         Me.btnReturn = New System.Windows.Forms.Button
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
-        Me.btnGenerateNewtraldata = New System.Windows.Forms.Button
+        Me.btnGenerateNeutralData = New System.Windows.Forms.Button
         Me.btnSave = New System.Windows.Forms.Button
         Me.btnReload = New System.Windows.Forms.Button
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
@@ -39,7 +39,7 @@ Partial Class frmUtils
         Me.radioDeg = New System.Windows.Forms.RadioButton
         Me.radioRaw = New System.Windows.Forms.RadioButton
         Me.Button3 = New System.Windows.Forms.Button
-        Me.btnSnedData = New System.Windows.Forms.Button
+        Me.btnSendData = New System.Windows.Forms.Button
         Me.btnDown_L = New System.Windows.Forms.Button
         Me.btnUp_L = New System.Windows.Forms.Button
         Me.btnDown_S = New System.Windows.Forms.Button
@@ -77,7 +77,7 @@ Partial Class frmUtils
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.btnGenerateNewtraldata)
+        Me.GroupBox2.Controls.Add(Me.btnGenerateNeutralData)
         Me.GroupBox2.Controls.Add(Me.btnSave)
         Me.GroupBox2.Controls.Add(Me.btnReload)
         Me.GroupBox2.Location = New System.Drawing.Point(411, 9)
@@ -87,14 +87,14 @@ Partial Class frmUtils
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "中立位置ファイル"
         '
-        'btnGenerateNewtraldata
+        'btnGenerateNeutralData
         '
-        Me.btnGenerateNewtraldata.Location = New System.Drawing.Point(3, 51)
-        Me.btnGenerateNewtraldata.Name = "btnGenerateNewtraldata"
-        Me.btnGenerateNewtraldata.Size = New System.Drawing.Size(57, 29)
-        Me.btnGenerateNewtraldata.TabIndex = 85
-        Me.btnGenerateNewtraldata.Text = "生成"
-        Me.btnGenerateNewtraldata.UseVisualStyleBackColor = True
+        Me.btnGenerateNeutralData.Location = New System.Drawing.Point(3, 51)
+        Me.btnGenerateNeutralData.Name = "btnGenerateNeutralData"
+        Me.btnGenerateNeutralData.Size = New System.Drawing.Size(57, 29)
+        Me.btnGenerateNeutralData.TabIndex = 85
+        Me.btnGenerateNeutralData.Text = "生成"
+        Me.btnGenerateNeutralData.UseVisualStyleBackColor = True
         '
         'btnSave
         '
@@ -213,7 +213,7 @@ Partial Class frmUtils
         Me.GroupBox1.Controls.Add(Me.chkMoveSlow)
         Me.GroupBox1.Controls.Add(Me.GroupBox4)
         Me.GroupBox1.Controls.Add(Me.Button3)
-        Me.GroupBox1.Controls.Add(Me.btnSnedData)
+        Me.GroupBox1.Controls.Add(Me.btnSendData)
         Me.GroupBox1.Controls.Add(Me.btnDown_L)
         Me.GroupBox1.Controls.Add(Me.btnUp_L)
         Me.GroupBox1.Controls.Add(Me.btnDown_S)
@@ -300,14 +300,14 @@ Partial Class frmUtils
         Me.Button3.Text = "脱　力"
         Me.Button3.UseVisualStyleBackColor = True
         '
-        'btnSnedData
+        'btnSendData
         '
-        Me.btnSnedData.Location = New System.Drawing.Point(309, 169)
-        Me.btnSnedData.Name = "btnSnedData"
-        Me.btnSnedData.Size = New System.Drawing.Size(57, 32)
-        Me.btnSnedData.TabIndex = 78
-        Me.btnSnedData.Text = "送信"
-        Me.btnSnedData.UseVisualStyleBackColor = True
+        Me.btnSendData.Location = New System.Drawing.Point(309, 169)
+        Me.btnSendData.Name = "btnSendData"
+        Me.btnSendData.Size = New System.Drawing.Size(57, 32)
+        Me.btnSendData.TabIndex = 78
+        Me.btnSendData.Text = "送信"
+        Me.btnSendData.UseVisualStyleBackColor = True
         '
         'btnDown_L
         '
@@ -552,7 +552,7 @@ Partial Class frmUtils
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Button3 As System.Windows.Forms.Button
-    Friend WithEvents btnSnedData As System.Windows.Forms.Button
+    Friend WithEvents btnSendData As System.Windows.Forms.Button
     Friend WithEvents btnDown_L As System.Windows.Forms.Button
     Friend WithEvents btnUp_L As System.Windows.Forms.Button
     Friend WithEvents btnDown_S As System.Windows.Forms.Button
@@ -568,7 +568,7 @@ Partial Class frmUtils
     Friend WithEvents btnPlmSave As System.Windows.Forms.Button
     Friend WithEvents btnPlmLoad As System.Windows.Forms.Button
     Friend WithEvents chkMoveSlow As System.Windows.Forms.CheckBox
-    Friend WithEvents btnGenerateNewtraldata As System.Windows.Forms.Button
+    Friend WithEvents btnGenerateNeutralData As System.Windows.Forms.Button
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents txtCooZ As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label

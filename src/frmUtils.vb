@@ -152,7 +152,7 @@ Public Class frmUtils
         passive_mode = True
         Button3.BackColor = active_button_color
         passive_mode = True
-        btnSnedData.Enabled = False
+        btnSendData.Enabled = False
     End Sub
 
     Private Sub btnReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReturn.Click
@@ -220,7 +220,7 @@ Public Class frmUtils
         Next
     End Sub
 
-    Private Sub btnSnedData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSnedData.Click
+    Private Sub btnSendData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendData.Click
         Dim hex_data(4) As Byte
         Dim diff_d As Integer
 
@@ -288,7 +288,7 @@ Public Class frmUtils
 
         If radioRaw.Checked = True Then
             If chkMoveSlow.Checked = True Then
-                ' 50 frames, matching the division by 50 in btnSnedData_Click. The steps are
+                ' 50 frames, matching the division by 50 in btnSendData_Click. The steps are
                 ' rounded, so the last frame is the target itself.
                 For i2 = 0 To 49
                     write_sio_command("B")
@@ -339,7 +339,7 @@ Public Class frmUtils
         If passive_mode = False Then
             Button3.BackColor = active_button_color
             passive_mode = True
-            btnSnedData.Enabled = False
+            btnSendData.Enabled = False
             ' The byte after "K" is written without waiting for an echo: 0 for passive, 1 for
             ' power on.
             write_sio_command("K")
@@ -348,7 +348,7 @@ Public Class frmUtils
         Else
             Button3.BackColor = org_back_color
             passive_mode = False
-            btnSnedData.Enabled = True
+            btnSendData.Enabled = True
             ' Only on the first power-on is a "B" frame with the text box positions sent before
             ' "K" 1.
             If first_move = True Then
@@ -475,7 +475,7 @@ Public Class frmUtils
         End If
     End Sub
 
-    Private Sub btnGenerateNewtraldata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateNewtraldata.Click
+    Private Sub btnGenerateNeutralData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateNeutralData.Click
         Dim current_data As Integer
         Dim ofset_data As Integer
 

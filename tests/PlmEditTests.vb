@@ -45,7 +45,7 @@ Public Class PlmEditTests
                        Editor.radioShift.Checked = True
                        Editor.radioMid.Checked = True
                        Editor.txtShiftDiff.Text = "15"
-                       Editor.txtPropotionDiff.Text = "2"
+                       Editor.txtProportionDiff.Text = "2"
 
                        ' → moves all three toward the right raw, which is the smaller here.
                        Ui.Click(Editor.btnUp_S)
@@ -56,7 +56,7 @@ Public Class PlmEditTests
                        Assert.Equal({10056.0, 7500.0, 4744.0}, {frmUtils.servo_st_en(0, 1, 1), frmUtils.servo_st_en(0, 1, 3), frmUtils.servo_st_en(0, 1, 5)})
 
                        ' ← steepens the left end by 2% of its span: 10056 + 2556 × 0.02.
-                       Editor.radioPropotion.Checked = True
+                       Editor.radioProportion.Checked = True
                        Editor.radioLeft.Checked = True
                        Ui.Click(Editor.btnDown_S)
                        Assert.Equal(10107.0, frmUtils.servo_st_en(0, 1, 1))

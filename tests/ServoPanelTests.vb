@@ -88,7 +88,7 @@ Public Class ServoPanelTests
                        Ui.Click(Panel.btnSave)
                        Assert.Equal(saved.Select(Function(value, i) "joint_data_org_" & i & "," & value), IO.File.ReadAllLines(file).Skip(1))
                        Panel.radioRaw.Checked = True
-                       Ui.Click(Panel.btnGenerateNewtraldata)
+                       Ui.Click(Panel.btnGenerateNeutralData)
                        Assert.Equal(Enumerable.Repeat("7500", 8), Boxes())
                    End Sub)
         Finally
@@ -164,7 +164,7 @@ Public Class ServoPanelTests
                             If degrees Then Panel.radioDeg.Checked = True Else Panel.radioRaw.Checked = True
                             Panel.chkMoveSlow.Checked = slow
                             SetBoxes(values)
-                            Ui.Click(Panel.btnSnedData)
+                            Ui.Click(Panel.btnSendData)
                             Panel.chkMoveSlow.Checked = False
                             Panel.radioRaw.Checked = True
                             If [then] IsNot Nothing Then [then]()
@@ -222,9 +222,9 @@ Public Class ServoPanelTests
                      SetBoxes("7000", "7100", "7200", "7300", "7400", "7500", "7600", "7700")
                  End Sub)
         Assert.Equal({"B 7000 7100 7200 7300 7400 7500 7600 7700", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
-        Ui.Run(Sub() Assert.True(Panel.btnSnedData.Enabled))
+        Ui.Run(Sub() Assert.True(Panel.btnSendData.Enabled))
         Assert.Equal({"K 0"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
-        Ui.Run(Sub() Assert.False(Panel.btnSnedData.Enabled))
+        Ui.Run(Sub() Assert.False(Panel.btnSendData.Enabled))
         Assert.Equal({"K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
         ' In degrees the first frame holds the angles' raw values: 45° → 6122 and 90° → 4744.
         Arm.Sent(Sub()
