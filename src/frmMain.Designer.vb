@@ -29,7 +29,7 @@ Partial Class frmMain
         Me.btnExit = New System.Windows.Forms.Button
         Me.SerialPort1 = New System.IO.Ports.SerialPort(Me.components)
         Me.btnUtils = New System.Windows.Forms.Button
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.comboBaudRate = New System.Windows.Forms.ComboBox
         Me.SuspendLayout()
         '
         'Label2
@@ -89,24 +89,24 @@ Partial Class frmMain
         Me.btnUtils.Text = "調　整"
         Me.btnUtils.UseVisualStyleBackColor = True
         '
-        'ComboBox1
+        'comboBaudRate
         '
-        Me.ComboBox1.AutoCompleteCustomSource.AddRange(New String() {"38400", "19200"})
-        Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Items.AddRange(New Object() {"9600", "19200", "38400", "115200"})
-        Me.ComboBox1.Location = New System.Drawing.Point(170, 26)
-        Me.ComboBox1.Margin = New System.Windows.Forms.Padding(4)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(84, 22)
-        Me.ComboBox1.TabIndex = 43
-        Me.ComboBox1.Text = "38400"
+        Me.comboBaudRate.AutoCompleteCustomSource.AddRange(New String() {"38400", "19200"})
+        Me.comboBaudRate.FormattingEnabled = True
+        Me.comboBaudRate.Items.AddRange(New Object() {"9600", "19200", "38400", "115200"})
+        Me.comboBaudRate.Location = New System.Drawing.Point(170, 26)
+        Me.comboBaudRate.Margin = New System.Windows.Forms.Padding(4)
+        Me.comboBaudRate.Name = "comboBaudRate"
+        Me.comboBaudRate.Size = New System.Drawing.Size(84, 22)
+        Me.comboBaudRate.TabIndex = 43
+        Me.comboBaudRate.Text = "38400"
         '
         'frmMain
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(354, 190)
-        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.comboBaudRate)
         Me.Controls.Add(Me.btnUtils)
         Me.Controls.Add(Me.btnExit)
         Me.Controls.Add(Me.btnComSwitch)
@@ -124,6 +124,6 @@ Partial Class frmMain
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
     Friend WithEvents btnUtils As System.Windows.Forms.Button
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents comboBaudRate As System.Windows.Forms.ComboBox
 
 End Class

@@ -69,7 +69,7 @@ Public Class frmMain
             '＊＊＊ COMポートオープン %%%
             With SerialPort1
                 Try
-                    .BaudRate = CInt(ComboBox1.Text)      'ﾎﾞｰﾚｰﾄ=x bpsに設定
+                    .BaudRate = CInt(comboBaudRate.Text)      'ﾎﾞｰﾚｰﾄ=x bpsに設定
                     ' PortName can only be set while closed, which the IsOpen check above ensures.
                     .PortName = comboSIO1.Text            'COMポート名を設定
                     .Open()                             'COMポートをオープン

@@ -33,12 +33,12 @@ Partial Class frmUtils
         Me.txtCooX = New System.Windows.Forms.TextBox
         Me.btnTest = New System.Windows.Forms.Button
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnPgmMode = New System.Windows.Forms.Button
         Me.chkMoveSlow = New System.Windows.Forms.CheckBox
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.radioDeg = New System.Windows.Forms.RadioButton
         Me.radioRaw = New System.Windows.Forms.RadioButton
-        Me.Button3 = New System.Windows.Forms.Button
+        Me.btnPassive = New System.Windows.Forms.Button
         Me.btnSendData = New System.Windows.Forms.Button
         Me.btnDown_L = New System.Windows.Forms.Button
         Me.btnUp_L = New System.Windows.Forms.Button
@@ -209,10 +209,10 @@ Partial Class frmUtils
         'GroupBox1
         '
         Me.GroupBox1.BackgroundImage = My.Resources.Resources.joint_image
-        Me.GroupBox1.Controls.Add(Me.Button1)
+        Me.GroupBox1.Controls.Add(Me.btnPgmMode)
         Me.GroupBox1.Controls.Add(Me.chkMoveSlow)
         Me.GroupBox1.Controls.Add(Me.GroupBox4)
-        Me.GroupBox1.Controls.Add(Me.Button3)
+        Me.GroupBox1.Controls.Add(Me.btnPassive)
         Me.GroupBox1.Controls.Add(Me.btnSendData)
         Me.GroupBox1.Controls.Add(Me.btnDown_L)
         Me.GroupBox1.Controls.Add(Me.btnUp_L)
@@ -241,14 +241,14 @@ Partial Class frmUtils
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "サーボパネル"
         '
-        'Button1
+        'btnPgmMode
         '
-        Me.Button1.Location = New System.Drawing.Point(309, 255)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(56, 32)
-        Me.Button1.TabIndex = 108
-        Me.Button1.Text = "ＰＧＭ"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnPgmMode.Location = New System.Drawing.Point(309, 255)
+        Me.btnPgmMode.Name = "btnPgmMode"
+        Me.btnPgmMode.Size = New System.Drawing.Size(56, 32)
+        Me.btnPgmMode.TabIndex = 108
+        Me.btnPgmMode.Text = "ＰＧＭ"
+        Me.btnPgmMode.UseVisualStyleBackColor = True
         '
         'chkMoveSlow
         '
@@ -291,14 +291,14 @@ Partial Class frmUtils
         Me.radioRaw.Text = "Raw"
         Me.radioRaw.UseVisualStyleBackColor = True
         '
-        'Button3
+        'btnPassive
         '
-        Me.Button3.Location = New System.Drawing.Point(245, 169)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(57, 32)
-        Me.Button3.TabIndex = 81
-        Me.Button3.Text = "脱　力"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.btnPassive.Location = New System.Drawing.Point(245, 169)
+        Me.btnPassive.Name = "btnPassive"
+        Me.btnPassive.Size = New System.Drawing.Size(57, 32)
+        Me.btnPassive.TabIndex = 81
+        Me.btnPassive.Text = "脱　力"
+        Me.btnPassive.UseVisualStyleBackColor = True
         '
         'btnSendData
         '
@@ -551,7 +551,7 @@ Partial Class frmUtils
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents btnPassive As System.Windows.Forms.Button
     Friend WithEvents btnSendData As System.Windows.Forms.Button
     Friend WithEvents btnDown_L As System.Windows.Forms.Button
     Friend WithEvents btnUp_L As System.Windows.Forms.Button
@@ -576,5 +576,5 @@ Partial Class frmUtils
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtCooX As System.Windows.Forms.TextBox
     Friend WithEvents btnTest As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnPgmMode As System.Windows.Forms.Button
 End Class

@@ -147,10 +147,10 @@ Public Class frmUtils
         Next
         radioRaw.Checked = True
         frmPlmEdit.cmbJointSelect.SelectedIndex = 0
-        ' The form opens in passive mode with Send disabled. The first Button3 click powers the
+        ' The form opens in passive mode with Send disabled. The first btnPassive click powers the
         ' servos.
         passive_mode = True
-        Button3.BackColor = active_button_color
+        btnPassive.BackColor = active_button_color
         passive_mode = True
         btnSendData.Enabled = False
     End Sub
@@ -333,11 +333,11 @@ Public Class frmUtils
 
 
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub btnPassive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPassive.Click
         Dim output_buffer(8) As Byte
 
         If passive_mode = False Then
-            Button3.BackColor = active_button_color
+            btnPassive.BackColor = active_button_color
             passive_mode = True
             btnSendData.Enabled = False
             ' The byte after "K" is written without waiting for an echo: 0 for passive, 1 for
@@ -346,7 +346,7 @@ Public Class frmUtils
             output_buffer(0) = 0
             frmMain.SerialPort1.Write(output_buffer, 0, 1)
         Else
-            Button3.BackColor = org_back_color
+            btnPassive.BackColor = org_back_color
             passive_mode = False
             btnSendData.Enabled = True
             ' Only on the first power-on is a "B" frame with the text box positions sent before
@@ -513,7 +513,7 @@ Public Class frmUtils
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnPgmMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPgmMode.Click
         frmPgmMode.Visible = True
         Me.Visible = False
         frmPlmEdit.Visible = False

@@ -65,7 +65,7 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    If Main.SerialPort1.IsOpen Then Ui.Click(Main.btnComSwitch)
                    Main.comboSIO1.Text = Arm.Port
-                   Main.ComboBox1.Text = "19200"
+                   Main.comboBaudRate.Text = "19200"
                    Ui.Click(Main.btnComSwitch)
                    Assert.True(Main.SerialPort1.IsOpen)
                    Assert.Equal(19200, Main.SerialPort1.BaudRate)
@@ -83,12 +83,12 @@ Public Class MainWindowTests
                                                       If Main.SerialPort1.IsOpen Then Ui.Click(Main.btnComSwitch)
                                                       For Each choice As String() In {({port, "38400"}), ({"", "38400"}), ({Arm.Port, "fast"})}
                                                           Main.comboSIO1.Text = choice(0)
-                                                          Main.ComboBox1.Text = choice(1)
+                                                          Main.comboBaudRate.Text = choice(1)
                                                           Ui.Click(Main.btnComSwitch)
                                                           Assert.False(Main.SerialPort1.IsOpen)
                                                           Assert.Equal(Values.org_back_color, Main.btnComSwitch.BackColor)
                                                       Next
-                                                      Main.ComboBox1.Text = "38400"
+                                                      Main.comboBaudRate.Text = "38400"
                                                   End Sub)
         Assert.Equal({port, "", Arm.Port}.Select(Function(name) "エラー！シリアルポート（ロボット内蔵メインＣＰＵ通信用）" & name & "のオープンに失敗しました。"), messages)
     End Sub

@@ -14,7 +14,7 @@ Public Class ProgramPanelTests
     Private Shared Function Run(program As String, Optional ByRef messages As List(Of String) = Nothing) As List(Of String)
         Arm.Connect()
         Ui.OpenPanel()
-        Arm.Sent(Sub() Ui.Click(Global.edu_arm1_vb.My.Forms.frmUtils.Button1))
+        Arm.Sent(Sub() Ui.Click(Global.edu_arm1_vb.My.Forms.frmUtils.btnPgmMode))
         Return Arm.Sent(Sub()
                             Pgm.txtPgm.Text = program
                             Ui.Click(Pgm.btnRun)
@@ -27,7 +27,7 @@ Public Class ProgramPanelTests
         Ui.OpenPanel()
         ' A new panel, as at the program's first ＰＧＭ.
         Ui.Run(Sub() Global.edu_arm1_vb.My.Forms.frmPgmMode = Nothing)
-        Dim lines As List(Of String) = Arm.Sent(Sub() Ui.Click(Global.edu_arm1_vb.My.Forms.frmUtils.Button1))
+        Dim lines As List(Of String) = Arm.Sent(Sub() Ui.Click(Global.edu_arm1_vb.My.Forms.frmUtils.btnPgmMode))
         ' Joint 1 at 90° and joint 2 at −85°: 4744, and 7500 + 2556 × 85 / 90 = 9914.
         Assert.Equal({"K 1", "B 7500 4744 9914 7500 7500 7500 7500 7500"}, lines)
     End Sub

@@ -150,7 +150,7 @@ Public Class ServoPanelTests
     Private Shared Sub PowerOn()
         Arm.Connect()
         Ui.OpenPanel()
-        Arm.Sent(Sub() If frmUtils.passive_mode Then Ui.Click(Panel.Button3))
+        Arm.Sent(Sub() If frmUtils.passive_mode Then Ui.Click(Panel.btnPassive))
     End Sub
 
     ''' <summary>
@@ -216,24 +216,24 @@ Public Class ServoPanelTests
         Arm.Connect()
         Ui.OpenPanel()
         Arm.Sent(Sub()
-                     If Not frmUtils.passive_mode Then Ui.Click(Panel.Button3)
+                     If Not frmUtils.passive_mode Then Ui.Click(Panel.btnPassive)
                      frmUtils.first_move = True
                      Panel.radioRaw.Checked = True
                      SetBoxes("7000", "7100", "7200", "7300", "7400", "7500", "7600", "7700")
                  End Sub)
-        Assert.Equal({"B 7000 7100 7200 7300 7400 7500 7600 7700", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        Assert.Equal({"B 7000 7100 7200 7300 7400 7500 7600 7700", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.btnPassive)))
         Ui.Run(Sub() Assert.True(Panel.btnSendData.Enabled))
-        Assert.Equal({"K 0"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        Assert.Equal({"K 0"}, Arm.Sent(Sub() Ui.Click(Panel.btnPassive)))
         Ui.Run(Sub() Assert.False(Panel.btnSendData.Enabled))
-        Assert.Equal({"K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        Assert.Equal({"K 1"}, Arm.Sent(Sub() Ui.Click(Panel.btnPassive)))
         ' In degrees the first frame holds the angles' raw values: 45° → 6122 and 90° → 4744.
         Arm.Sent(Sub()
-                     Ui.Click(Panel.Button3)
+                     Ui.Click(Panel.btnPassive)
                      frmUtils.first_move = True
                      Panel.radioDeg.Checked = True
                      SetBoxes("0", "45", "0", "90", "0", "0", "0", "0")
                  End Sub)
-        Assert.Equal({"B 7500 6122 7500 4744 7500 7500 7500 7500", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.Button3)))
+        Assert.Equal({"B 7500 6122 7500 4744 7500 7500 7500 7500", "K 1"}, Arm.Sent(Sub() Ui.Click(Panel.btnPassive)))
         Ui.Run(Sub() Panel.radioRaw.Checked = True)
     End Sub
 End Class
