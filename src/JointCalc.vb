@@ -104,7 +104,7 @@ Public Class JointCalc
     ''' Takes three points and returns the direction of segment 1→2 measured from segment 0→1, in
     ''' radians within (-π, π]. Example: (0,0), (0,1), (1,1) gives -π/2.
     ''' </summary>
-    Public Shared Function vector_dir_f(ByRef coo(,) As Double)
+    Public Shared Function vector_dir_f(ByRef coo(,) As Double) As Double
 
         Dim line_coo(2, 2) As Double
         Dim ang As Double

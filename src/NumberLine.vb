@@ -16,16 +16,12 @@ Public Class NumberLine
     ''' </summary>
     Public Shared Sub type1b(ByRef coo(,) As Double, ByVal length As Double, ByVal point_num As Integer)
         Dim i As Integer
-        Dim y As Double
-        Dim dat_n As Integer
         Dim omega As Double
         Dim angle As Double
 
-        y = length
-        dat_n = point_num
         omega = PI * 2 / point_num
         angle = omega
-        Dim dx0 As Double = y / point_num
+        Dim dx0 As Double = length / point_num
         Dim dist As Double
 
         coo(0, 0) = 0.0

@@ -11,16 +11,13 @@ Public Class frmPgmMode
     '指示位置にサーボを移動する
     Public Shared Sub move_servo(ByRef joint_ang() As Double)
         Dim j, servo_data As Integer
-        Dim tx_byte As Byte() = New Byte(4) {}
 
         'サーボ角度範囲チェック
-        Dim a As Integer = 0
         ' Every joint is checked before anything is sent, so an out-of-range angle aborts the
         ' whole move and no partial command reaches the arm. joint_ang must hold at least 8
         ' entries.
         For j = 0 To 7
-            Dim c As Integer = j
-            If joint_ang(j) < frmUtils.servo_min_max(a, c, 0) Or joint_ang(j) > frmUtils.servo_min_max(a, c, 1) Then
+            If joint_ang(j) < frmUtils.servo_min_max(0, j, 0) Or joint_ang(j) > frmUtils.servo_min_max(0, j, 1) Then
                 MsgBox("エラー：入力値が関節稼働範囲を超えています", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If

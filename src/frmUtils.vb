@@ -151,7 +151,6 @@ Public Class frmUtils
         ' servos.
         passive_mode = True
         btnPassive.BackColor = active_button_color
-        passive_mode = True
         btnSendData.Enabled = False
     End Sub
 
@@ -221,7 +220,6 @@ Public Class frmUtils
     End Sub
 
     Private Sub btnSendData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendData.Click
-        Dim hex_data(4) As Byte
         Dim diff_d As Integer
 
         If radioRaw.Checked = True Then
@@ -264,8 +262,7 @@ Public Class frmUtils
     ''' range.
     ''' </summary>
     Private Function move_all_servo(ByRef servo_data_present() As Integer, ByRef servo_diff() As Integer) As Boolean
-        Dim i, i2, i3 As Integer
-        Dim hex_data(4) As Byte
+        Dim i, i2 As Integer
         Dim servo_output_val As Integer
         Dim output_str As String
         Dim input_deg As Double
@@ -275,10 +272,8 @@ Public Class frmUtils
         ' max). If any joint is out of range, nothing is sent.
         If radioDeg.Checked = True Then
             For i = 0 To 7
-                i3 = 0
-                i2 = i
                 input_deg = Val(ar_textbox(i).Text)
-                If input_deg < servo_min_max(i3, i2, 0) Or input_deg > servo_min_max(i3, i2, 1) Then
+                If input_deg < servo_min_max(0, i, 0) Or input_deg > servo_min_max(0, i, 1) Then
                     MsgBox("エラー：入力値が関節稼働範囲を超えています", MsgBoxStyle.Exclamation)
                     Return False
                 End If
@@ -477,9 +472,7 @@ Public Class frmUtils
 
     Private Sub btnGenerateNeutralData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerateNeutralData.Click
         Dim current_data As Integer
-        Dim ofset_data As Integer
 
-        ofset_data = 0
         For i% = 0 To 7
             ' Fills the raw value for 0 degrees whichever unit is selected.
             current_data = angle2servo(i, 0)
