@@ -213,8 +213,8 @@ Public Class JointCalc
         Dim a11 As Double
         Dim c2 As Double
         Dim d As Double
-        Dim D1 As Double
-        Dim D2 As Double
+        Dim X2 As Double
+        Dim Y2 As Double
         Dim X As Double
         Dim Y As Double
         Dim cx As Double
@@ -222,7 +222,7 @@ Public Class JointCalc
         Dim minus_cog_x As Double
         Dim minus_cog_y As Double
         Dim k_min As Double
-        Dim a123 As Double
+        Dim offset As Double
 
         Dim s11 As Double
 
@@ -269,25 +269,25 @@ Public Class JointCalc
 
             'encircle
             '極小座標を求める
-            Dim GX As Double = 0.0
+            Dim min_coo As Double = 0.0
             For i = 0 To 1
                 For ii = 0 To 1
-                    If coo(i, ii) < GX Then
-                        GX = coo(i, ii)
+                    If coo(i, ii) < min_coo Then
+                        min_coo = coo(i, ii)
                     End If
                 Next
             Next
             'x,y軸に接する最低の正方形の対角線セット座標を求める
             '2円の距離＝(r(0)+r(1)/2*2)
             'の座標となる位置をここにセット
-            a123 = (r(0) + r(1)) * 2 - GX
+            offset = (r(0) + r(1)) * 2 - min_coo
 
             ' Shifts both centres by the same amount so all coordinates are positive. The shift is
             ' subtracted again when results are written, so the geometry is unchanged.
-            x0 = coo(0, 0) + a123
-            y0 = coo(0, 1) + a123
-            x1 = coo(1, 0) + a123
-            y1 = coo(1, 1) + a123
+            x0 = coo(0, 0) + offset
+            y0 = coo(0, 1) + offset
+            x1 = coo(1, 0) + offset
+            y1 = coo(1, 1) + offset
             '
             a = r(0)
             b = r(1)
@@ -319,8 +319,8 @@ Public Class JointCalc
             Y = a * c2 * uvec(1) + a * s11 * rvec(1) + y0
 
             '交点は求められたので交点1のセット
-            coo(0, 0) = X - a123
-            coo(0, 1) = Y - a123
+            coo(0, 0) = X - offset
+            coo(0, 1) = Y - offset
 
             ' cx, cy is the foot of the perpendicular from the first point onto the centre line,
             ' a*c2 along uvec from centre 0. k_min is the distance to it.
@@ -334,11 +334,11 @@ Public Class JointCalc
             k_min = Math.Sqrt(minus_cog_x * minus_cog_x + minus_cog_y * minus_cog_y)
 
             ' The second point is the first mirrored across the centre line, 2*k_min along -rvec.
-            D1 = -rvec(0) * 2 * k_min + X
-            D2 = -rvec(1) * 2 * k_min + Y
+            X2 = -rvec(0) * 2 * k_min + X
+            Y2 = -rvec(1) * 2 * k_min + Y
 
-            coo(1, 0) = D1 - a123
-            coo(1, 1) = D2 - a123
+            coo(1, 0) = X2 - offset
+            coo(1, 1) = Y2 - offset
 
             Return 0
         End If
